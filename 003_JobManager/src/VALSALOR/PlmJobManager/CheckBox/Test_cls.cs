@@ -1,8 +1,7 @@
 using System;
 using VALSALOR.PlmDataEx.CheckBoxIfc;
 using VALSALOR.Tools;
-using VALSALOR.Tools.JF_ToolsFile;
-using VALSALOR.Tools.Extensions;
+using static VALSALOR.Tools.JF_ToolsFile;
 
 namespace VALSALOR.PlmJobManager.CheckBox {
   /// <summary>
