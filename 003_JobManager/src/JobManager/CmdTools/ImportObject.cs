@@ -151,6 +151,8 @@ namespace JobManager.CmdTools
         public long SizeBytes;
         [XmlAttribute]
         public string HashCode;
+        [XmlAttribute]
+        public string FileDPNE;
     }
 
 }

@@ -3,11 +3,9 @@ using System.Windows.Forms;
 using Microsoft.VisualBasic;
 using VALSALOR.Tools;
 using VALSALOR.Tools.CLA;
-using VALSALOR.Tools.Extensions;
 using VALSALOR.PlmJobManager.JobServer;
 using JobManager.CmdTools.Contracts;
 using JobManager.CmdTools.Controller;
-using JobManager.CmdTools.DomainModel;
 
 
 namespace JobManager.CmdTools.TcDataSync_2012_02 {

@@ -1,11 +1,11 @@
 using System;
 using System.IO;
 using System.Diagnostics;
-using VALSALOR.PlmJobManager.JobServer;
 
 
 namespace JobManager.CmdTools.LiPEC10Matrix_2012_03.Flows
 {
+    using VALSALOR.PlmJobManager.JobServer;
     public class CheckinUnlockSimulateFlow
     {
         public CheckinUnlockSimulateFlow()

@@ -2,11 +2,11 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Diagnostics;
-using VALSALOR.PlmJobManager.JobServer;
 
 
 namespace JobManager.CmdTools.LiPEC10Matrix_2012_03.Flows
 {
+    using VALSALOR.PlmJobManager.JobServer;
     public class CheckoutSimulateFlow 
     {
         private DirectoryInfo partsRootDir;
