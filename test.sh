@@ -9,6 +9,7 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 tests=$(ls */tests/bin/Debug/net48/*.Tests.dll)
 rm -f test-results.xml
 set +e
+export PATH="$PWD/stubs/bin:$PATH" HOME="$(mktemp -d)"
 MONO_IOMAP=all xvfb-run -a mono "$runner" $tests -xml test-results.xml -noshadow
 rc=$?
 set -e

@@ -25,12 +25,10 @@ namespace Infragistics.Win.Misc
     }
 
     /// <summary>
-    /// A button that shows its container's control below itself until the user leaves it.
+    /// A button that shows its container's control below itself until the focus leaves it.
     /// </summary>
     public class UltraDropDownButton : Button
     {
-        ToolStripDropDown DropDown_Obj;
-
         public UIElementButtonStyle ButtonStyle { get; set; }
         public string PopupItemKey { get; set; }
         public UltraPopupControlContainer PopupItemProvider { get; set; }
@@ -45,13 +43,21 @@ namespace Infragistics.Win.Misc
             base.OnClick(e);
             Control popup = PopupItemProvider?.PopupControl;
             if (popup == null) return;
-            if (DropDown_Obj == null)
+            if (popup.Parent != Parent)
             {
-                popup.Visible = true;
-                DropDown_Obj = new ToolStripDropDown { Padding = Padding.Empty };
-                DropDown_Obj.Items.Add(new ToolStripControlHost(popup) { AutoSize = false, Size = popup.Size, Margin = Padding.Empty });
+                Parent.Controls.Add(popup);
             }
-            DropDown_Obj.Show(this, new Point(0, Height));
+            popup.Leave -= Popup_Leave;
+            popup.Leave += Popup_Leave;
+            popup.Location = new Point(Left, Bottom);
+            popup.Visible = true;
+            popup.BringToFront();
+            popup.Focus();
+        }
+
+        static void Popup_Leave(object sender, System.EventArgs e)
+        {
+            ((Control)sender).Visible = false;
         }
     }
 }
