@@ -27,6 +27,5 @@ Module Main
     ''' </summary>
     Public Sub ShowSplashScreen()
         SplashScreen.Show()
-        SplashScreen.Refresh()
     End Sub
 End Module

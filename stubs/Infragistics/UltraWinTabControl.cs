@@ -80,8 +80,16 @@ namespace Infragistics.Win.UltraWinTabControl
 
         internal void Remove(UltraTab tab)
         {
+            int index = Tabs.IndexOf(tab);
+            bool wasSelected = Owner.Inner.SelectedTab == tab.TabPage;
             Tabs.Remove(tab);
             Owner.Inner.TabPages.Remove(tab.TabPage);
+            if (wasSelected && Tabs.Count > 0)
+            {
+                // The next tab is chosen and shown, as a click on it would do.
+                Owner.Inner.SelectedIndex = -1;
+                Owner.Inner.SelectedIndex = Math.Min(index, Tabs.Count - 1);
+            }
         }
 
         public void Clear()
