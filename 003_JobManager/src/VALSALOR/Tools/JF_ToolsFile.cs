@@ -39,15 +39,9 @@ namespace VALSALOR.Tools
             }
             catch (Exception ex)
             {
-                SetError(result, ex, dir_DP);
+                result.SetException(ex, dir_DP);
             }
             return result;
-        }
-
-        static void SetError(JF_Return_cls result, Exception ex, String info)
-        {
-            result.ErrMsg_enum = JF_ErrHandler_cls.Appl_ErrMsg_Enum.err0002_GeneralException;
-            result.ErrMsg = JF_ErrHandler_cls.MyAppl_ExToStr(result.ErrMsg_enum, ex, info);
         }
 
         public class FileDef_cls
@@ -85,7 +79,7 @@ namespace VALSALOR.Tools
                 }
                 catch (Exception ex)
                 {
-                    SetError(Result, ex, File_DPNE);
+                    Result.SetException(ex, File_DPNE);
                 }
             }
 
@@ -101,7 +95,7 @@ namespace VALSALOR.Tools
                 }
                 catch (Exception ex)
                 {
-                    SetError(Result, ex, File_DPNE);
+                    Result.SetException(ex, File_DPNE);
                 }
             }
         }

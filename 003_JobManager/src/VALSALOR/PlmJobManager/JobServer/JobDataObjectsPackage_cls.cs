@@ -54,8 +54,7 @@ namespace VALSALOR.PlmJobManager.JobServer
             }
             catch (Exception ex)
             {
-                result.ErrMsg_enum = JF_ErrHandler_cls.Appl_ErrMsg_Enum.err0002_GeneralException;
-                result.ErrMsg = JF_ErrHandler_cls.MyAppl_ExToStr(result.ErrMsg_enum, ex, file_DPNE);
+                result.SetException(ex, file_DPNE);
             }
             return result;
         }
