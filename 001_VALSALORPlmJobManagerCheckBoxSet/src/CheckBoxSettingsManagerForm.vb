@@ -293,11 +293,11 @@ Public Class CheckBoxSettingsManagerForm
     End Sub
 
     Private Sub CheckBoxSettingsManagerForm_SizeChanged(sender As Object, e As System.EventArgs) Handles Me.SizeChanged
-        ' The first SizeChanged only seeds My.Settings.Size when it is still (0, 0), which means
-        ' no size was ever stored. It does not overwrite a saved size before Shown restores it.
+        ' Until Shown has run, SizeChanged only seeds My.Settings.Size when it is still (0, 0),
+        ' which means no size was ever stored. It does not overwrite a saved size before Shown
+        ' restores it.
         If Tools_cls.GetTools_obj.firstStart Then
             If My.Settings.Size = New Drawing.Size(0, 0) Then My.Settings.Size = Me.Size
-            Tools_cls.GetTools_obj.firstStart = False
         Else
             ' Heights of 200 px or less are never stored, so a shrunken window does not replace
             ' the saved size.
@@ -307,7 +307,8 @@ Public Class CheckBoxSettingsManagerForm
 
     Private Sub CheckBoxSettingsManagerForm_LocationChanged(sender As Object, e As System.EventArgs) Handles Me.LocationChanged
         ' A minimized window reports a location of -32000, -32000. Negative X is therefore not
-        ' stored, but the screen name always is.
+        ' stored, but the screen name is. Until Shown has restored the saved place, nothing is.
+        If Tools_cls.GetTools_obj.firstStart Then Return
         If Me.Location.X >= 0 Then My.Settings.Location = Me.Location ' set location if on screen  
         My.Settings.Screen = Screen.FromControl(Me).DeviceName.ToString
     End Sub
@@ -328,6 +329,7 @@ Public Class CheckBoxSettingsManagerForm
         End If
         ' Closes the splash screen that Load opened, so it stays up until the form is first shown.
         SplashScreen.Close()
+        Tools_cls.GetTools_obj.firstStart = False
     End Sub
 
     Private Sub CheckBoxSettingsManagerForm_Load(sender As Object, e As System.EventArgs) Handles Me.Load

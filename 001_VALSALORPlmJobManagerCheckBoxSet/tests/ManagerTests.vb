@@ -119,11 +119,11 @@ Public Class ManagerTests
         Assert.Equal("original dif", Form.CompareUltraTabControl.Tabs(0).TabPage.Controls(0).Text)
         Assert.Equal(3, Form.UltraListView1.Items.Count)
 
+        Form.TabControl1.SelectedTab = Form.Compare
         Form.CompareUltraTabControl.SelectedTab = Form.CompareUltraTabControl.Tabs(1)
         Assert.IsType(Of TiffCompareViewer)(Form.CompareUltraTabControl.Tabs(1).TabPage.Controls(0))
 
         ShowSettings()
-        Form.TabControl1.SelectedTab = Form.Compare
         Form.compareButton.PerformClick()
         Dim report As Control = Form.CompareUltraTabControl.SelectedTab.TabPage.Controls(0)
         Assert.StartsWith("Comp. ", Form.CompareUltraTabControl.SelectedTab.Text)
@@ -207,5 +207,23 @@ Public Class ManagerTests
         Assert.Equal("PSPad.exe " & Path.Combine(dir, "door_#CB1_#CB2_CBDif.txt") & " /D " & cb1 & " " & cb2 & vbLf, calls)
 
         Assert.Equal("explorer.exe " & dir & vbLf, StubCalls(Sub() Tools.OpenDirectory(dir)))
+    End Sub
+
+    <Fact>
+    Public Sub ShownRestoresTheStoredPlaceAndSizeAndKeepsThem()
+        Dim stored = VALSALOR.PlmJobManager.CheckBox.SettingsManager.My.MySettings.Default
+        VALSALOR.PlmJobManager.CheckBox.SettingsManager.My.MyProject.Forms.CheckBoxSettingsManagerForm = Nothing
+        Tools.firstStart = True
+        stored.Location = New Point(120, 90)
+        stored.Size = New Size(900, 600)
+        stored.Screen = Screen.PrimaryScreen.DeviceName
+
+        Dim managerForm As CheckBoxSettingsManagerForm = Form
+        Application.DoEvents()
+
+        Assert.Equal(New Point(120, 90), managerForm.Location)
+        Assert.Equal(New Size(900, 600), managerForm.Size)
+        Assert.Equal(New Point(120, 90), stored.Location)
+        Assert.Equal(New Size(900, 600), stored.Size)
     End Sub
 End Class
