@@ -293,11 +293,9 @@ Public Class CheckBoxSettingsManagerForm
     End Sub
 
     Private Sub CheckBoxSettingsManagerForm_SizeChanged(sender As Object, e As System.EventArgs) Handles Me.SizeChanged
-        ' Until Shown has run, SizeChanged only seeds My.Settings.Size when it is still (0, 0),
-        ' which means no size was ever stored. It does not overwrite a saved size before Shown
-        ' restores it.
         If Tools_cls.GetTools_obj.firstStart Then
-            If My.Settings.Size = New Drawing.Size(0, 0) Then My.Settings.Size = Me.Size
+            ' Until Shown has run, nothing is stored: a saved size is not overwritten before Shown
+            ' restores it, nor is the size the form has before it is scaled stored.
         Else
             ' Heights of 200 px or less are never stored, so a shrunken window does not replace
             ' the saved size.
@@ -329,6 +327,8 @@ Public Class CheckBoxSettingsManagerForm
         End If
         ' Closes the splash screen that Load opened, so it stays up until the form is first shown.
         SplashScreen.Close()
+        ' A (0, 0) size means no size was ever stored: the size the form was shown at is seeded.
+        If My.Settings.Size = New Drawing.Size(0, 0) Then My.Settings.Size = Me.Size
         Tools_cls.GetTools_obj.firstStart = False
     End Sub
 

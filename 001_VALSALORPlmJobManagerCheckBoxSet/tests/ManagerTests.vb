@@ -209,21 +209,45 @@ Public Class ManagerTests
         Assert.Equal("explorer.exe " & dir & vbLf, StubCalls(Sub() Tools.OpenDirectory(dir)))
     End Sub
 
-    <Fact>
-    Public Sub ShownRestoresTheStoredPlaceAndSizeAndKeepsThem()
-        Dim stored = VALSALOR.PlmJobManager.CheckBox.SettingsManager.My.MySettings.Default
+    Private Shared ReadOnly Property Stored As VALSALOR.PlmJobManager.CheckBox.SettingsManager.My.MySettings
+        Get
+            Return VALSALOR.PlmJobManager.CheckBox.SettingsManager.My.MySettings.Default
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The form made anew and shown as on a start, with what Stored holds.
+    ''' </summary>
+    Private Shared Function StartedForm() As CheckBoxSettingsManagerForm
         VALSALOR.PlmJobManager.CheckBox.SettingsManager.My.MyProject.Forms.CheckBoxSettingsManagerForm = Nothing
         Tools.firstStart = True
-        stored.Location = New Point(120, 90)
-        stored.Size = New Size(900, 600)
-        stored.Screen = Screen.PrimaryScreen.DeviceName
-
         Dim managerForm As CheckBoxSettingsManagerForm = Form
         Application.DoEvents()
+        Return managerForm
+    End Function
+
+    <Fact>
+    Public Sub ShownRestoresTheStoredPlaceAndSizeAndKeepsThem()
+        Stored.Location = New Point(120, 90)
+        Stored.Size = New Size(900, 600)
+        Stored.Screen = Screen.PrimaryScreen.DeviceName
+
+        Dim managerForm As CheckBoxSettingsManagerForm = StartedForm()
 
         Assert.Equal(New Point(120, 90), managerForm.Location)
         Assert.Equal(New Size(900, 600), managerForm.Size)
-        Assert.Equal(New Point(120, 90), stored.Location)
-        Assert.Equal(New Size(900, 600), stored.Size)
+        Assert.Equal(New Point(120, 90), Stored.Location)
+        Assert.Equal(New Size(900, 600), Stored.Size)
+    End Sub
+
+    <Fact>
+    Public Sub AFirstStartShowsEveryControlAndStoresThatSize()
+        Stored.Size = New Size(0, 0)
+
+        Dim managerForm As CheckBoxSettingsManagerForm = StartedForm()
+
+        Dim button As Button = managerForm.openDirButton
+        Assert.InRange(managerForm.RectangleToClient(button.RectangleToScreen(button.ClientRectangle)).Right, 0, managerForm.ClientSize.Width)
+        Assert.Equal(managerForm.Size, Stored.Size)
     End Sub
 End Class
