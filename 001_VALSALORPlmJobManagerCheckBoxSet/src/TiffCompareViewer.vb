@@ -100,6 +100,8 @@ Public Class TiffCompareViewer
 		Dim g As Graphics = Graphics.FromImage(resized)
 
 		g.DrawImage(original, 0, 0, resized.Width + 1, resized.Height + 1)
+		g.Dispose()
+		original.Dispose()
 
 		Return resized
 
@@ -129,9 +131,9 @@ Public Class TiffCompareViewer
 	Private Sub CopyFileNameToClipboard()
 	End Sub
 	Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
-		' The label stays empty when no image was shown, and Clipboard.SetText rejects an empty
-		' string.
-		Clipboard.SetText(Me.FileNameLabel.Text)
+		' The label stays empty when no image was shown; then nothing is copied, as
+		' Clipboard.SetText rejects an empty string.
+		If Me.FileNameLabel.Text <> "" Then Clipboard.SetText(Me.FileNameLabel.Text)
 	End Sub
 
 #End Region ' PictureBox

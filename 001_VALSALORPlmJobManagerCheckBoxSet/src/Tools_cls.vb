@@ -248,13 +248,12 @@ Public Class Tools_cls
 
     ''' <summary>
     ''' Searches only the folders directly under the root whose names match "*Bin*Custom*", and
-    ''' only their top level, for "CheckBoxSettings*.xml". An empty root gives an empty list.
-    ''' Any other root must be an existing folder, because Directory.GetDirectories throws for a
-    ''' missing one.
+    ''' only their top level, for "CheckBoxSettings*.xml". An empty or missing root gives an
+    ''' empty list.
     ''' </summary>
     Private Function GetCheckBoxSettingFilesFromFileSystem() As Collections.Specialized.StringCollection
         Dim returnValue As New Collections.Specialized.StringCollection
-        If Not Me.root_DP.Equals("") Then
+        If Not Me.root_DP.Equals("") AndAlso IO.Directory.Exists(Me.root_DP) Then
             Dim defCbXmlFileNEPattern As String = "CheckBoxSettings*.xml"
             Dim matchDirs_DP() As String = System.IO.Directory.GetDirectories(Me.root_DP, "*Bin*Custom*")
             For Each matchDir_DP As String In matchDirs_DP
@@ -937,8 +936,8 @@ Public Class Tools_cls
         'If cb xml files are set and cb xml dir is diferent
         ' reload cb group box and clear the tabs
         If IO.File.Exists(CheckBoxSettingsManagerForm.xml1TextBox.Text) AndAlso IO.File.Exists(CheckBoxSettingsManagerForm.xml2TextBox.Text) Then
-            ' The "_" test covers the whole path, not only the file name.
-            If CheckBoxSettingsManagerForm.xml1TextBox.Text.Contains("_") AndAlso CheckBoxSettingsManagerForm.xml2TextBox.Text.Contains("_") Then
+            ' The "_" test looks at the file names only, not at their folders.
+            If VALSALOR.Tools.JF_ToolsFile.ParsePath_N(CheckBoxSettingsManagerForm.xml1TextBox.Text).Contains("_") AndAlso VALSALOR.Tools.JF_ToolsFile.ParsePath_N(CheckBoxSettingsManagerForm.xml2TextBox.Text).Contains("_") Then
 
                 ' The group folder is taken from the first file only.
                 Dim cbDir As String = VALSALOR.Tools.JF_ToolsFile.ParsePath_DP(CheckBoxSettingsManagerForm.xml1TextBox.Text)
@@ -976,10 +975,10 @@ Public Class Tools_cls
 
 
                 ' Takes the files of the group folder that carry the first extension and skips
-                ' any whose path contains the second. Each file yields one group name, and
+                ' any whose name contains the second. Each file yields one group name, and
                 ' each name is added only once.
                 For Each filePath_DPNE As String In IO.Directory.GetFiles(cbDir, "*" & extentionStartString & extentionA & ".xml", IO.SearchOption.TopDirectoryOnly)
-                    If Not filePath_DPNE.Contains(extentionB) Then
+                    If Not VALSALOR.Tools.JF_ToolsFile.ParsePath_NE(filePath_DPNE).Contains(extentionB) Then
 
                         Dim file_N As String = VALSALOR.Tools.JF_ToolsFile.ParsePath_N(filePath_DPNE)
                         If file_N.Contains("master_") Then
@@ -1143,9 +1142,9 @@ Public Class Tools_cls
             For Each actFile As String In tifFiles
                 If actFile.ToUpper.Contains("merge.tif".ToUpper) Then
                     fileMerge = actFile
-                ElseIf actFile.ToUpper.Contains(Me.cbGroupExtention1.ToUpper & ".tif".ToUpper) And Not actFile.ToUpper.Contains(Me.cbGroupExtention2.ToUpper) Then
+                ElseIf actFile.ToUpper.Contains(Me.cbGroupExtention1.ToUpper & ".tif".ToUpper) And Not VALSALOR.Tools.JF_ToolsFile.ParsePath_NE(actFile).ToUpper.Contains(Me.cbGroupExtention2.ToUpper) Then
                     fileExtToCompare1 = actFile
-                ElseIf actFile.ToUpper.Contains(Me.cbGroupExtention2.ToUpper & ".tif".ToUpper) And Not actFile.ToUpper.Contains(Me.cbGroupExtention1.ToUpper) Then
+                ElseIf actFile.ToUpper.Contains(Me.cbGroupExtention2.ToUpper & ".tif".ToUpper) And Not VALSALOR.Tools.JF_ToolsFile.ParsePath_NE(actFile).ToUpper.Contains(Me.cbGroupExtention1.ToUpper) Then
                     fileExtToCompare2 = actFile
                 End If
             Next
@@ -1278,13 +1277,13 @@ Public Class Tools_cls
         For Each file_DPNE As String In files_p
             Dim fileTemp As String = "#File" & argIndex.ToString & "_DPNE#"
             If returnValue.ToUpper.Contains(fileTemp.ToUpper) Then
-                returnValue = returnValue.Replace(fileTemp, file_DPNE)
+                returnValue = Replace(returnValue, fileTemp, file_DPNE, Compare:=CompareMethod.Text)
             End If
             argIndex = argIndex + 1
         Next
 
         If returnValue.ToUpper.Contains("#File_DP#".ToUpper) Then
-            returnValue = returnValue.Replace("#File_DP#", executionDir_p)
+            returnValue = Replace(returnValue, "#File_DP#", executionDir_p, Compare:=CompareMethod.Text)
         End If
 
 

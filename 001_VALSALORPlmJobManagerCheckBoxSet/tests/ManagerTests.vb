@@ -109,6 +109,18 @@ Public Class ManagerTests
     End Sub
 
     <Fact>
+    Public Sub ARootThatIsGoneLeavesTheListEmpty()
+        Dim root As String = NewDir()
+        UseSettingsFile(NewDir())
+        Tools.SetRoot_DP(False, False, False, root)
+        Directory.Delete(root, True)
+
+        Tools.SetCheckBoxXmlFilesToComboBox()
+
+        Assert.Empty(Form.availableCBXmlFilesComboBox.Items)
+    End Sub
+
+    <Fact>
     Public Sub CompareTabFindsGroupsImagesAndComparesWithoutProgramDefinition()
         Dim dir As String = OpenDoorGroup()
 
@@ -134,6 +146,31 @@ Public Class ManagerTests
         Assert.Equal(Path.Combine(dir, "win_#CB1.xml"), Form.xml1TextBox.Text)
         Assert.Equal(Path.Combine(dir, "win_#CB2.xml"), Form.xml2TextBox.Text)
         Assert.Empty(TabTexts())
+    End Sub
+
+    <Fact>
+    Public Sub ExtensionsInTheFolderNameHideNoGroupOrImage()
+        Dim dir As String = Path.Combine(NewDir(), "CB1 vs CB2")
+        Directory.Move(NewGroupDir(), dir)
+        UseSettingsFile(dir)
+        SetCompareFiles(Path.Combine(dir, "door_#CB1.xml"), Path.Combine(dir, "door_#CB2.xml"))
+
+        Assert.Equal({"all", "door", "win"}, Form.selectCompareGroupComboBox.Items.Cast(Of String).OrderBy(Function(s) s))
+        Form.TabControl1.SelectedTab = Form.Compare
+        Form.CompareUltraTabControl.SelectedTab = Form.CompareUltraTabControl.Tabs(1)
+        Dim viewer = DirectCast(Form.CompareUltraTabControl.Tabs(1).TabPage.Controls(0), TiffCompareViewer)
+        Assert.NotNull(viewer.extention1PictureBox.Image)
+        Assert.NotNull(viewer.extention2PictureBox.Image)
+    End Sub
+
+    <Fact>
+    Public Sub CopyingTheNameOfAMergeImageThatIsGoneCopiesNothing()
+        Dim dir As String = OpenDoorGroup()
+        IO.File.Delete(Path.Combine(dir, "door_sheet1_#CB1_#CB2_merge.tif"))
+        Form.TabControl1.SelectedTab = Form.Compare
+        Form.CompareUltraTabControl.SelectedTab = Form.CompareUltraTabControl.Tabs(1)
+
+        DirectCast(Form.CompareUltraTabControl.Tabs(1).TabPage.Controls(0), TiffCompareViewer).ToolStripMenuItem1.PerformClick()
     End Sub
 
     <Fact>
@@ -171,6 +208,12 @@ Public Class ManagerTests
         Assert.Equal("Q1", Tools.cbGroupExtention1)
         Assert.Equal("Q2", Tools.cbGroupExtention2)
         Assert.Equal({"all", "plate_master", "rib_2"}, Form.selectCompareGroupComboBox.Items.Cast(Of String).OrderBy(Function(s) s))
+
+        dir = Path.Combine(NewDir(), "job_1")
+        Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(Path.Combine(dir, "plate.xml"), "<CB/>")
+        SetCompareFiles(Path.Combine(dir, "plate.xml"), Path.Combine(dir, "plate.xml"))
+        Assert.Equal({"all"}, Form.selectCompareGroupComboBox.Items.Cast(Of String))
     End Sub
 
     <Fact>
