@@ -198,19 +198,22 @@ Public Class Tools_cls
 
         GetCheckBoxSettingFilesFromFileSystem = New StringCollection
 
-        ' An empty root skips the scan and returns an empty list.
-        If Not root_DP.Equals("") Then
+        ' An empty or missing root skips the scan and returns an empty list; an unreadable folder
+        ' ends it with the files found so far.
+        If Not root_DP.Equals("") AndAlso Directory.Exists(root_DP) Then
+            Try
+                ' Only direct subfolders whose name contains "BinServer.Custom" are searched, and
+                ' only their top level.
+                Dim tmpDirectory() As String = Directory.GetDirectories(root_DP, "*BinServer.Custom*")
 
-            ' Only direct subfolders whose name contains "BinServer.Custom" are searched, and only
-            ' their top level.
-            Dim tmpDirectory() As String = Directory.GetDirectories(root_DP, "*BinServer.Custom*")
-
-            For Each singBinServerCustomDirPath_DP As String In tmpDirectory
-                Dim tmpXmlFiles() As String = Directory.GetFiles(singBinServerCustomDirPath_DP, "CheckBoxSettings*.xml", SearchOption.TopDirectoryOnly)
-                For Each singXMLFileSetting_DPNE As String In tmpXmlFiles
-                    GetCheckBoxSettingFilesFromFileSystem.Add(singXMLFileSetting_DPNE)
+                For Each singBinServerCustomDirPath_DP As String In tmpDirectory
+                    Dim tmpXmlFiles() As String = Directory.GetFiles(singBinServerCustomDirPath_DP, "CheckBoxSettings*.xml", SearchOption.TopDirectoryOnly)
+                    For Each singXMLFileSetting_DPNE As String In tmpXmlFiles
+                        GetCheckBoxSettingFilesFromFileSystem.Add(singXMLFileSetting_DPNE)
+                    Next
                 Next
-            Next
+            Catch ex As UnauthorizedAccessException
+            End Try
         End If
     End Function
 

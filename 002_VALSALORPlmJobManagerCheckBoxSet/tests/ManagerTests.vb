@@ -105,5 +105,8 @@ Public Class ManagerTests
         Dim text As String = Path.Combine(root, "report.txt")
         IO.File.WriteAllText(text, "x")
         Assert.True(RunClosingMessageBox(Sub() Assert.False(Tools_cls.GetTools_obj.FileIsXmlFile(text))))
+
+        Directory.Delete(root, True)
+        Assert.Empty(Tools_cls.GetTools_obj.GetCheckBoxSettingFiles())
     End Sub
 End Class
