@@ -58,6 +58,15 @@ namespace JobManager.Tests
         }
 
         [Fact]
+        public void ASyncLineOfALongerItemNameIsNotTakenForTheShorterOne()
+        {
+            string dir = JobRoot("4711/A", "47110/A");
+            File.WriteAllLines(Path.Combine(dir, "sync.txt"), new[] { "47110".PadRight(125) + "ITEM (ITEM)" });
+            Assert.Equal(0, Program.Main(new[] { "-JobRoot_DP", dir, "-DataSync_Report_DPNE", Path.Combine(dir, "sync.txt") }));
+            Assert.Equal(new[] { "1", "0" }, Result(dir).Select(o => o.ProcessData_Obj.ProcessResultCode));
+        }
+
+        [Fact]
         public void MissingJobRootOrOptionFails()
         {
             var output = new StringWriter();

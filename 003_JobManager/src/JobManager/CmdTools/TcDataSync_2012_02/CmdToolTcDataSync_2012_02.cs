@@ -202,7 +202,7 @@ namespace JobManager.CmdTools.TcDataSync_2012_02 {
 
             foreach (string line_str in _FileObj.ListOfString) {
               var line_up = line_str.Trim().ToUpper();
-              if (line_up.StartsWith(item_obj.ObjectIr.ItemNameRev.ToUpper())) {
+              if ((line_up + " ").StartsWith(item_obj.ObjectIr.ItemNameRev.ToUpper() + " ")) {
                 if (line_up.EndsWith("SUCCESS")) { // OK result
                   item_obj.ProcessData_Obj.ProcessResultCode = "0";
                   item_obj.ProcessData_Obj.ProcessResultMsg = "Sy.OK"; break;
@@ -255,7 +255,7 @@ namespace JobManager.CmdTools.TcDataSync_2012_02 {
               Prefix = (" Obj:[" + (line_str + Strings.StrDup(128, " ")).Substring(0, 125).Trim() + "] Msg:[" +
                 (line_str + Strings.StrDup(128, " ")).Substring(125).Trim() + "]");
 
-              if (line_up.StartsWith(item_obj.ObjectIr.ItemName.ToUpper()))
+              if ((line_up + " ").StartsWith(item_obj.ObjectIr.ItemName.ToUpper() + " "))
               {
                 if (line_up.EndsWith("ITEM (ITEM)"))
                 { // OK result
