@@ -1,5 +1,4 @@
 using System;
-using Microsoft.VisualBasic;
 
 namespace VALSALOR.Tools
 {
@@ -8,7 +7,6 @@ namespace VALSALOR.Tools
 	/// its base.
 	/// </summary>
 	[System.Obsolete("Methode ist veraltet bitte ersetzen durch: JF_Stopwatch_cls")]
-    [Microsoft.VisualBasic.CompilerServices.OptionText()]
     public class JF_StopwatchForPerformance_cls : JF_Stopwatch_cls
     {
         public JF_StopwatchForPerformance_cls(String NameIn)
