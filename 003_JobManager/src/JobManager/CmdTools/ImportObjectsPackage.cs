@@ -38,9 +38,7 @@ namespace JobManager.CmdTools
         /// </summary>
         public static ImportObjectsPackage DeseializeFrom(string xmlFileDPNE)
         {
-            ImportObjectsPackage ret = null;
-            ret = XmlSerializableObject<ImportObjectsPackage>.DeseializeFrom(xmlFileDPNE);
-            return ret; 
+            return XmlSerializableObject<ImportObjectsPackage>.DeseializeFrom(xmlFileDPNE);
         }
     }
 }

@@ -24,9 +24,7 @@ namespace JobManager.CmdTools
 
         public static ProcessedObjectsPackage DeseializeFrom(string xmlFileDPNE)
         {
-            ProcessedObjectsPackage ret = null;
-            ret = XmlSerializableObject<ProcessedObjectsPackage>.DeseializeFrom(xmlFileDPNE);
-            return ret;
+            return XmlSerializableObject<ProcessedObjectsPackage>.DeseializeFrom(xmlFileDPNE);
         }
 
     }

@@ -29,9 +29,7 @@ namespace JobManager.CmdTools
         /// </summary>
         public static ProcessingObjectsPackage DeseializeFrom(string xmlFileDPNE)
         {
-            ProcessingObjectsPackage ret = null;
-            ret = XmlSerializableObject<ProcessingObjectsPackage>.DeseializeFrom(xmlFileDPNE);
-            return ret;
+            return XmlSerializableObject<ProcessingObjectsPackage>.DeseializeFrom(xmlFileDPNE);
         }
     }
 

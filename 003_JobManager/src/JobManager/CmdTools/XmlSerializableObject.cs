@@ -34,12 +34,10 @@ namespace JobManager.CmdTools
         protected static T DeseializeFrom(string xmlFileDPNE)
         {
             XmlSerializer xs = new XmlSerializer(typeof(T));
-            T ret;
             using (FileStream fs = File.Open(xmlFileDPNE, FileMode.Open, FileAccess.Read))
             {
-                ret = (T)xs.Deserialize(fs);
+                return (T)xs.Deserialize(fs);
             }
-            return ret;
         }
     }
 }
