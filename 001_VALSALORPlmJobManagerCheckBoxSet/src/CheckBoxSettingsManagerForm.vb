@@ -6,9 +6,8 @@ Public Class CheckBoxSettingsManagerForm
     End Sub
 
     Private Sub availableCBXmlFilesComboBox_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles availableCBXmlFilesComboBox.KeyPress
-        ' Chr(13) is Enter, which lets a path typed into the combo be loaded without changing the
-        ' selection.
-        If e.KeyChar = Chr(13) Then
+        ' Enter lets a path typed into the combo be loaded without changing the selection.
+        If e.KeyChar = ControlChars.Cr Then
             Tools_cls.GetTools_obj.loadCbSettings()
         End If
     End Sub
@@ -84,7 +83,7 @@ Public Class CheckBoxSettingsManagerForm
             If data.ContainsFileDropList Then
 
                 ' Only the first dropped file is used. Any further files in the drop are ignored.
-                Tools_cls.GetTools_obj.loadXMLFileToCompareToTextBox(data.GetFileDropList()(0).ToString, xml1TextBox)
+                Tools_cls.GetTools_obj.loadXMLFileToCompareToTextBox(data.GetFileDropList()(0), xml1TextBox)
                 Tools_cls.GetTools_obj.SaveAdditionCbSettings(xml1TextBox.Text, Tools_cls.GetTools_obj.settings_obj.CbExtractedFile1)
             End If
         End If
@@ -118,7 +117,7 @@ Public Class CheckBoxSettingsManagerForm
             If data.ContainsFileDropList Then
 
                 ' Only the first dropped file is used. Any further files in the drop are ignored.
-                Tools_cls.GetTools_obj.loadXMLFileToCompareToTextBox(data.GetFileDropList()(0).ToString, xml2TextBox)
+                Tools_cls.GetTools_obj.loadXMLFileToCompareToTextBox(data.GetFileDropList()(0), xml2TextBox)
                 Tools_cls.GetTools_obj.SaveAdditionCbSettings(xml2TextBox.Text, Tools_cls.GetTools_obj.settings_obj.CbExtractedFile2)
             End If
         End If
@@ -308,14 +307,14 @@ Public Class CheckBoxSettingsManagerForm
         ' stored, but the screen name is. Until Shown has restored the saved place, nothing is.
         If Tools_cls.GetTools_obj.firstStart Then Return
         If Me.Location.X >= 0 Then My.Settings.Location = Me.Location ' set location if on screen  
-        My.Settings.Screen = Screen.FromControl(Me).DeviceName.ToString
+        My.Settings.Screen = Screen.FromControl(Me).DeviceName
     End Sub
 
     Private Sub CheckBoxSettingsManagerForm_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
         ' get correct scrren
         Dim myScreen As Screen = Screen.AllScreens(0)
         For Each scr As Screen In Screen.AllScreens
-            If scr.DeviceName.ToString.Equals(My.Settings.Screen) Then myScreen = scr
+            If scr.DeviceName.Equals(My.Settings.Screen) Then myScreen = scr
         Next
         ' The saved location is applied only if it lies on that screen. Otherwise the form keeps
         ' its manual start position.

@@ -1112,8 +1112,8 @@ Public Class Tools_cls
 
             If (item.Value.ToString.ToUpper.EndsWith(".tiff".ToUpper) Or item.Value.ToString.ToUpper.EndsWith(".tif".ToUpper)) And item.Value.ToString.ToUpper.Contains("merge".ToUpper) Then
                 Dim fileNameLeft As String
-                Dim roomLeft As Integer = item.Text.ToString.LastIndexOf(Me.extentionStartString & Me.cbGroupExtention1)
-                Dim roomRight As Integer = item.Text.ToString.LastIndexOf(Me.extentionStartString & Me.cbGroupExtention2)
+                Dim roomLeft As Integer = item.Text.LastIndexOf(Me.extentionStartString & Me.cbGroupExtention1)
+                Dim roomRight As Integer = item.Text.LastIndexOf(Me.extentionStartString & Me.cbGroupExtention2)
 
                 If roomRight > -1 Then
                     If roomRight < roomLeft Then
@@ -1122,7 +1122,7 @@ Public Class Tools_cls
                 End If
 
                 If roomLeft > -1 Then
-                    fileNameLeft = item.Text.ToString.Substring(0, roomLeft)
+                    fileNameLeft = item.Text.Substring(0, roomLeft)
                     compareFileList.Add(fileNameLeft)
                 End If
 

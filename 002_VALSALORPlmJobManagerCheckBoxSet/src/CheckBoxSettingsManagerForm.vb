@@ -105,7 +105,7 @@ Partial Public Class CheckBoxSettingsManagerForm
         If files Is Nothing = False AndAlso files.ContainsFileDropList Then
             ' Only the first file of the drop list is loaded. Any further dropped files are
             ' ignored.
-            Tools_cls.GetTools_obj().loadXMLFileToCompareToTextBox(files.GetFileDropList.Item(0).ToString, xml1TextBox)
+            Tools_cls.GetTools_obj().loadXMLFileToCompareToTextBox(files.GetFileDropList.Item(0), xml1TextBox)
         End If
     End Sub
     Private Sub xml2TextBox_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles xml2TextBox.DragEnter
@@ -120,7 +120,7 @@ Partial Public Class CheckBoxSettingsManagerForm
         Dim files As Windows.Forms.DataObject = TryCast(e.Data, Windows.Forms.DataObject)
         If files Is Nothing = False AndAlso files.ContainsFileDropList Then
             ' Only the first dropped file is used, as for the first box.
-            Tools_cls.GetTools_obj().loadXMLFileToCompareToTextBox(files.GetFileDropList.Item(0).ToString, xml2TextBox)
+            Tools_cls.GetTools_obj().loadXMLFileToCompareToTextBox(files.GetFileDropList.Item(0), xml2TextBox)
         End If
     End Sub
 
