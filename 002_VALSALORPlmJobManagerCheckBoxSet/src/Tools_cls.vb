@@ -98,7 +98,7 @@ Public Class Tools_cls
 
     Public Function GetCheckBoxSettingFiles() As StringCollection
 
-        Dim done_List As StringCollection = GetCheckBoxSettingFilesFromSettings()
+        Dim settings_List As StringCollection = GetCheckBoxSettingFilesFromSettings()
         Dim fileSystem_List As StringCollection = GetCheckBoxSettingFilesFromFileSystem()
 
         GetCheckBoxSettingFiles = New StringCollection
@@ -108,7 +108,7 @@ Public Class Tools_cls
         ' files.
         For Each singFile_DPNE As String In fileSystem_List
             Dim fileIsInSettings As Boolean = False
-            For Each singFileSaved_DPNE As String In done_List
+            For Each singFileSaved_DPNE As String In settings_List
                 If singFile_DPNE.Equals(singFileSaved_DPNE) Then
                     fileIsInSettings = True
                 End If
@@ -124,7 +124,7 @@ Public Class Tools_cls
 
         ' Saved entries follow; one that is missing or no longer parses is removed from
         ' My.Settings here, as a side effect of reading.
-        For Each singFileSaved_DPNE As String In done_List
+        For Each singFileSaved_DPNE As String In settings_List
             If File.Exists(singFileSaved_DPNE) AndAlso fileIsCheckBoxXmlFile(singFileSaved_DPNE) Then
                 GetCheckBoxSettingFiles.Add(singFileSaved_DPNE)
             Else
@@ -338,11 +338,11 @@ Public Class Tools_cls
 
     Public Sub SetDefaultCBXmlFile()
 
-        Dim tmpFbd As New OpenFileDialog
-        If tmpFbd.ShowDialog() = DialogResult.OK Then
+        Dim tmpOfd As New OpenFileDialog
+        If tmpOfd.ShowDialog() = DialogResult.OK Then
 
-            If fileIsCheckBoxXmlFile(tmpFbd.FileName) Then
-                My.Settings.CBXmlDefault = tmpFbd.FileName
+            If fileIsCheckBoxXmlFile(tmpOfd.FileName) Then
+                My.Settings.CBXmlDefault = tmpOfd.FileName
                 CheckBoxSettingsManagerForm.default_CB_Xml_File.Text = My.Settings.CBXmlDefault
                 defaultSettingsFile_DPNE = My.Settings.CBXmlDefault
                 ' While CBXmlFiles is still Nothing, the new default is neither added to the list
@@ -350,17 +350,17 @@ Public Class Tools_cls
                 If My.Settings.CBXmlFiles IsNot Nothing Then
                     Dim found As Boolean = False
                     For Each tmpFile In My.Settings.CBXmlFiles
-                        If tmpFile.Equals(tmpFbd.FileName) Then found = True
+                        If tmpFile.Equals(tmpOfd.FileName) Then found = True
                     Next
 
                     If found = False Then
-                        My.Settings.CBXmlFiles.Add(tmpFbd.FileName)
+                        My.Settings.CBXmlFiles.Add(tmpOfd.FileName)
                     End If
 
                     SetCheckBoxXmlFilesToComboBox()
                 End If
             Else
-                MsgBox("The file '" & tmpFbd.FileName & "' is not a valid CheckBox Settings file!")
+                MsgBox("The file '" & tmpOfd.FileName & "' is not a valid CheckBox Settings file!")
 
             End If
 
@@ -373,7 +373,7 @@ Public Class Tools_cls
         ' A path that does not exist leaves the text box's earlier content in place.
         If File.Exists(xmlFile_DPNE) Then
             textBox.Clear()
-            textBox.Text = (xmlFile_DPNE)
+            textBox.Text = xmlFile_DPNE
         End If
 
     End Sub
@@ -439,23 +439,23 @@ Public Class Tools_cls
             ' The report name is built from both file names. For example, file1
             ' "CheckBoxSettings_Prod" gives "Prod", and file2 "CheckBoxSettings_Test" then gives
             ' "CheckBoxSettings_Test_Prod_CBDif.txt".
-            Dim tmpDif_ListStr_N As String = VALSALOR.Tools.JF_ToolsFile.ParsePath_N(file1_N_p)
+            Dim tmpDifFile_N As String = VALSALOR.Tools.JF_ToolsFile.ParsePath_N(file1_N_p)
 
-            If tmpDif_ListStr_N.Contains("_") Then
+            If tmpDifFile_N.Contains("_") Then
                 ' Keeps the text after the last underscore. A name ending in "_" therefore gives
                 ' an empty part.
-                tmpDif_ListStr_N = tmpDif_ListStr_N.Substring(tmpDif_ListStr_N.LastIndexOf("_"c)).Trim("_"c)
+                tmpDifFile_N = tmpDifFile_N.Substring(tmpDifFile_N.LastIndexOf("_"c)).Trim("_"c)
             Else
-                tmpDif_ListStr_N = VALSALOR.Tools.JF_ToolsFile.ParsePath_N(file1_N_p)
+                tmpDifFile_N = VALSALOR.Tools.JF_ToolsFile.ParsePath_N(file1_N_p)
             End If
 
-            Dim tmpDif_ListStr_NE As String = VALSALOR.Tools.JF_ToolsFile.ParsePath_N(file2_N_p) & "_" & tmpDif_ListStr_N & "_CBDif.txt"
+            Dim tmpDifFile_NE As String = VALSALOR.Tools.JF_ToolsFile.ParsePath_N(file2_N_p) & "_" & tmpDifFile_N & "_CBDif.txt"
 
-            If tmpDif_ListStr_NE.Equals("") Then
-                tmpDif_ListStr_NE = "CBCompTempFile.txt"
+            If tmpDifFile_NE.Equals("") Then
+                tmpDifFile_NE = "CBCompTempFile.txt"
             End If
 
-            Dim tmpFilePath_DPNE As String = Path.Combine(Path.GetTempPath, tmpDif_ListStr_NE)
+            Dim tmpFilePath_DPNE As String = Path.Combine(Path.GetTempPath, tmpDifFile_NE)
 
             ' An earlier report with the same name in the temp folder is overwritten.
             Using tmpStWriter As New StreamWriter(tmpFilePath_DPNE)
