@@ -128,8 +128,6 @@ Public Class TiffCompareViewer
 		OpenImage(Me.extention2PictureBox)
 	End Sub
 
-	Private Sub CopyFileNameToClipboard()
-	End Sub
 	Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
 		' The label stays empty when no image was shown; then nothing is copied, as
 		' Clipboard.SetText rejects an empty string.

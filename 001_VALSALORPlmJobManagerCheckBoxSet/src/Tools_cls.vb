@@ -840,10 +840,6 @@ Public Class Tools_cls
         Dim fileExtention As String = VALSALOR.Tools.JF_ToolsFile.ParsePath_E(file_DPNE)
 
         Dim imageIndex As Integer = 0
-        Try
-        Catch ex As Exception
-
-        End Try
 
         If imageIndex = 0 Then
             If fileExtention.ToUpper.Contains(".tif".ToUpper) Then
@@ -897,7 +893,6 @@ Public Class Tools_cls
     ''' </summary>
     Public Sub SetOriginalDifTifFileToTextBox(ByVal cbDifTifFileOriginal_p As String)
         If IO.File.Exists(cbDifTifFileOriginal_p) Then
-            Dim tab As New UltraTab
             Me.cbDifTifFileOriginal = cbDifTifFileOriginal_p
             Dim tabText As String = "Org. CB Dif File"
             Dim tabTag As String
